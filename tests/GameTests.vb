@@ -58,21 +58,17 @@ Public Class GameTests
 
     <Fact>
     Sub Hurdle_AHurdleStepNeedsShiftAndNoOtherStepDoes()
-        Dim lastX As Integer = -1, expected, triedAt As Integer, wrong As New List(Of Integer)
+        Dim triedAt As Integer
         Init()
         Stage = 2
-        Run(AddressOf Game_100mHardle, Sub()
-                                           If Not Form.lblInfo.Text.StartsWith("Running key") Then lastX = -1 : Return
-                                           If NowKeyCode = eqKey Then Return
-                                           If lastX >= 0 AndAlso MyX - lastX <> expected Then wrong.Add(lastX)
-                                           ' The first press on each step is of the wrong kind and must not move the runner.
-                                           Dim first As Boolean = triedAt <> MyX
-                                           lastX = MyX
-                                           triedAt = MyX
-                                           expected = If(first, 0, 1)
-                                           Press(eqKey, ((MyX + 1) Mod 7 = 0) <> first)
-                                       End Sub)
-        Assert.Empty(wrong)
+        ' The first press on each step is of the wrong kind and must not move the runner.
+        Dim choose As Func(Of Integer) = Function()
+                                             Dim first As Boolean = triedAt <> MyX
+                                             triedAt = MyX
+                                             Press(eqKey, ((MyX + 1) Mod 7 = 0) <> first)
+                                             Return If(first, 0, 1)
+                                         End Function
+        Assert.Empty(Race(AddressOf Game_100mHardle, "Running key", choose))
         Assert.Equal(3, Infos.Where(Function(s) s.StartsWith("You Win!")).Count())
     End Sub
 
@@ -96,28 +92,24 @@ Public Class GameTests
 
     <Fact>
     Sub Swim_OnceOutOfBreathOnlyShiftMovesTheSwimmer()
-        Dim lastX As Integer = -1, expected, triedAt, breathless As Integer, wrong As New List(Of Integer)
+        Dim triedAt, breathless As Integer
         Init()
         Stage = 4
-        Run(AddressOf Game_50mSwim, Sub()
-                                        If Not Form.lblInfo.Text.StartsWith("Swimming key") Then lastX = -1 : Return
-                                        If NowKeyCode = eqKey Then Return
-                                        If lastX >= 0 AndAlso MyX - lastX <> expected Then wrong.Add(lastX)
-                                        lastX = MyX
-                                        If Air <= 0 Then
-                                            ' Out of breath a plain letter is tried first, then Shift+letter.
-                                            expected = If(triedAt = MyX, 1, 0)
-                                            If expected = 0 Then breathless += 1
-                                            Press(eqKey, triedAt = MyX)
-                                            triedAt = MyX
-                                        ElseIf Air > 2 AndAlso (breathless > 0 OrElse MyX < 5) Then
-                                            expected = 1
-                                            Press(eqKey)
-                                        Else
-                                            lastX = -1
-                                        End If
-                                    End Sub)
-        Assert.Empty(wrong)
+        ' Out of breath a plain letter is tried first, then Shift+letter.
+        Dim choose As Func(Of Integer) = Function()
+                                             If Air <= 0 Then
+                                                 Dim breathe As Boolean = triedAt = MyX
+                                                 If Not breathe Then breathless += 1
+                                                 triedAt = MyX
+                                                 Press(eqKey, breathe)
+                                                 Return If(breathe, 1, 0)
+                                             ElseIf Air > 2 AndAlso (breathless > 0 OrElse MyX < 5) Then
+                                                 Press(eqKey)
+                                                 Return 1
+                                             End If
+                                             Return -1
+                                         End Function
+        Assert.Empty(Race(AddressOf Game_50mSwim, "Swimming key", choose))
         Assert.NotEqual(0, breathless)
         Assert.Equal(3, Infos.Where(Function(s) s.StartsWith("You Win!")).Count())
     End Sub

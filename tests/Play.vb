@@ -29,6 +29,20 @@ Friend Module Play
         End Using
     End Sub
 
+    ' Plays a race a press at a time and returns the steps where a press did not move the runner by the
+    ' count that choose gave; choose presses a key and returns that count, or -1 to press none yet.
+    Function Race(ByVal routine As Action, ByVal prompt As String, ByVal choose As Func(Of Integer)) As List(Of Integer)
+        Dim lastX As Integer = -1, expected As Integer, wrong As New List(Of Integer)
+        Run(routine, Sub()
+                         If Not Form.lblInfo.Text.StartsWith(prompt) Then lastX = -1 : Return
+                         If NowKeyCode = eqKey Then Return
+                         If lastX >= 0 AndAlso MyX - lastX <> expected Then wrong.Add(lastX)
+                         expected = choose()
+                         lastX = If(expected < 0, -1, MyX)
+                     End Sub)
+        Return wrong
+    End Function
+
     Private Sub Note(ByVal texts As List(Of String), ByVal text As String)
         If text <> "" AndAlso (texts.Count = 0 OrElse texts(texts.Count - 1) <> text) Then texts.Add(text)
     End Sub
