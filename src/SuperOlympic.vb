@@ -217,7 +217,7 @@ Module SuperOlympic
                             P = -100
                         Case 4
                             '最悪のファール
-                            P = -999
+                            P = -100
                         Case 1
                             '投てき！！
                             P = -999
@@ -579,6 +579,8 @@ Module SuperOlympic
                     'メイントラック
                     MyGraphics.DrawLine(MyPen, Locate(38), Locate(10), Locate(38), Locate(15))
                 Next
+                MyGraphics.Dispose()
+                MyPen.Dispose()
             Case 2              'ハードル競走
                 MyPen = New System.Drawing.Pen(Color.White, 3)
                 MyPen.DashStyle = System.Drawing.Drawing2D.DashStyle.Dash
@@ -598,6 +600,8 @@ Module SuperOlympic
                     MyGraphics.DrawLine(MyPen, Locate(i) + 3, Locate(12), Locate(i) + 3, Locate(12) - 10)
                     MyGraphics.DrawLine(MyPen, Locate(i) + 3, Locate(14), Locate(i) + 3, Locate(14) - 10)
                 Next
+                MyGraphics.Dispose()
+                MyPen.Dispose()
 
             Case 3
 
@@ -621,6 +625,8 @@ Module SuperOlympic
         For I As Integer = 20 To 360 Step 4
             MyGraphics.DrawLine(MyPen, Locate(0), I, Locate(39), I)
         Next
+        MyGraphics.Dispose()
+        MyPen.Dispose()
 
         mainform.picManA.Visible = False
         mainform.picManB.Visible = False

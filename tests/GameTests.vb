@@ -73,16 +73,16 @@ Public Class GameTests
     End Sub
 
     <Fact>
-    Sub HammerThrow_SpaceAtFrame1ThrowsAndAtFrame2Or3Fouls()
+    Sub HammerThrow_SpaceAtFrame1ThrowsAndAtAnyOtherFrameFouls()
         Dim frames As Integer, last As Object = Nothing
         Init()
         Stage = 3
-        ' Scene 1 throws at the third time frame 1 is drawn, scene 2 fouls at frame 2 and scene 3 at frame 3.
+        ' Scene 1 throws at the third time frame 1 is drawn, scene 2 fouls at frame 2 and scene 3 at frame 4.
         Run(AddressOf Game_HammerThrow, Sub()
                                             If Form.lblInfo.Text <> "Throw key;[SPACE BAR]" Then frames = 0 : last = Nothing : Return
                                             If Form.picManA.Image Is last Then Return
                                             last = Form.picManA.Image
-                                            If last Is {Form.picMan2, Form.picMan3, Form.picMan4}(Scene - 1).Image Then frames += 1
+                                            If last Is {Form.picMan2, Form.picMan3, Form.picMan1}(Scene - 1).Image Then frames += 1
                                             If frames = If(Scene = 1, 3, 1) Then Press(" ")
                                         End Sub)
         ' The third frame 1 of scene 1 is the ninth pass, waited with i = 50 - 8, doubled by the throw.
