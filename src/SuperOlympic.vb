@@ -25,9 +25,9 @@ Module SuperOlympic
             Stage = 1                           'ステージ番号設定
             Game_100mRun()
 
-            ' 100m-Hardle
+            ' 100m-Hurdle
             Stage = 2                           'ステージ番号設定
-            Game_100mHardle()
+            Game_100mHurdle()
 
             ' Hammer-Throw
             Stage = 3                           'ステージ番号設定
@@ -265,7 +265,7 @@ Module SuperOlympic
     End Sub
 
 
-    Sub Game_100mHardle()
+    Sub Game_100mHurdle()
         Dim SceneName As String = ""    'シーン名
 
         'ステップの最大数を設定

@@ -68,7 +68,7 @@ Public Class GameTests
                                              Press(eqKey, ((MyX + 1) Mod 7 = 0) <> first)
                                              Return If(first, 0, 1)
                                          End Function
-        Assert.Empty(Race(AddressOf Game_100mHardle, "Running key", choose))
+        Assert.Empty(Race(AddressOf Game_100mHurdle, "Running key", choose))
         Assert.Equal(3, Infos.Where(Function(s) s.StartsWith("You Win!")).Count())
     End Sub
 
