@@ -138,7 +138,7 @@ Module SuperOlympic
             Else
                 ' The ^ operator yields a Double that is converted back to Integer. For example,
                 ' winning the final at 38 against 30 scores 8 * 3^2 = 72.
-                Score = (MyX - TekiX) * CInt(Scene) ^ 2
+                Score = (MyX - TekiX) * Scene ^ 2
                 mainform.lblInfo.Text = "You Win! (" & Score & "Points)"
                 Points = Points + Score
                 mainform.lblTotalPoint.Text = "Total Score : " & Points & "Points"
@@ -342,7 +342,7 @@ Module SuperOlympic
                 mainform.lblInfo.Text = "You lose..."
                 Scene = 999
             Else
-                Score = (MyX - TekiX) * CInt(Scene) ^ 2
+                Score = (MyX - TekiX) * Scene ^ 2
                 mainform.lblInfo.Text = "You Win! (" & Score & "Points)"
                 Points = Points + Score
                 mainform.lblTotalPoint.Text = "Total Score : " & Points & "Points"
@@ -444,7 +444,7 @@ Module SuperOlympic
                 mainform.lblInfo.Text = "You lose..."
                 Scene = 999
             Else
-                Score = (MyX - TekiX) * CInt(Scene) ^ 2
+                Score = (MyX - TekiX) * Scene ^ 2
                 mainform.lblInfo.Text = "You Win! (" & Score & "Points)"
                 Points = Points + Score
                 mainform.lblTotalPoint.Text = "Total Score : " & Points & "Points"
